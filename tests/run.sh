@@ -1,0 +1,12 @@
+#!/usr/bin/env bash
+# Builds FE2 and its tests, sets up the stand-ins on a copy of their web content and a new drive
+# folder, and runs all tests with Mono.
+set -e
+cd "$(dirname "$0")/.."
+rm -rf .state/www .state/drives .state/mail
+mkdir -p .state && cp -r stubs/www .state/www
+export FE2_WWW=$PWD/.state/www
+source stubs/env.sh
+dotnet build tests/FE2.Tests/FE2.Tests.vbproj -nologo -v q -clp:ErrorsOnly
+LD_PRELOAD=$FE2_PRELOAD mono ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/xunit.console.exe \
+  tests/FE2.Tests/bin/Debug/net48/FE2.Tests.dll -noshadow "$@"
