@@ -490,6 +490,7 @@ Public Class Form1
             MsgBox("Download error. Please try again later")
             End
         End Try
+        fd.Hide()
     End Sub
     Public Sub LoadArticlesLoisPourDisplayWhileSearching()
 
@@ -599,6 +600,7 @@ Public Class Form1
         Dim IntOfHits As Integer = 0
         While Pos <> -1
             Pos = rtbxOuChercher.Find(strAChercher, index, RichTextBoxFinds.None)
+            If Pos <> -1 Then rtbxOuChercher.Select(Pos, strAChercher.Length)
             If Pos <> -1 Then IntOfHits += 1
             rtbxOuChercher.SelectionBackColor = Color.White
             If Pos + rtbxOuChercher.SelectionLength <> rtbxOuChercher.TextLength Then

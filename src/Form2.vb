@@ -811,10 +811,11 @@ Partial Public Class Form2
         Dim startIndex As Integer = 1
         Dim sortieDeBoucle As Integer
         ' RichTextBoxFinds.None searches case-insensitively and matches inside words. Each hit is
-        ' left selected by Find and painted yellow. The return value is the number of hits.
+        ' selected and painted yellow. The return value is the number of hits.
         Dim retValC As Integer = 0
         Do Until sortieDeBoucle = -1
             sortieDeBoucle = rtbxOuChercher.Find(strAChercher, startIndex, RichTextBoxFinds.None)
+            If sortieDeBoucle <> -1 Then rtbxOuChercher.Select(sortieDeBoucle, strAChercher.Length)
             If (sortieDeBoucle <> -1) Then
                 retValC = retValC + 1
             End If

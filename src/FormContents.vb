@@ -13,8 +13,8 @@ Public Class FormContents
     Private Sub FormContents_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Load errors are skipped, so the form opens with an empty box.
         On Error Resume Next
-        If System.IO.File.Exists("C:\WINDOWS\fim2ilah\fimcontents.rtf") Then
-            Me.RichTextBox1.LoadFile("C:\WINDOWS\fim2ilah\fimcontents.rtf")
+        If System.IO.File.Exists("C:\WINDOWS\xfim16\fimcontents.rtf") Then
+            Me.RichTextBox1.LoadFile("C:\WINDOWS\xfim16\fimcontents.rtf")
         End If
     End Sub
 

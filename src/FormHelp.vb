@@ -13,8 +13,8 @@ Public Class FormHelp
     Private Sub FormHelp_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
         ' A missing file leaves the box empty.
-        If System.IO.File.Exists("C:\WINDOWS\fim2ilah\fimmusaed.rtf") Then
-            Me.RichTextBox1.LoadFile("C:\WINDOWS\fim2ilah\fimmusaed.rtf")
+        If System.IO.File.Exists("C:\WINDOWS\xfim16\fimmusaed.rtf") Then
+            Me.RichTextBox1.LoadFile("C:\WINDOWS\xfim16\fimmusaed.rtf")
         End If
     End Sub
 
