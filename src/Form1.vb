@@ -417,6 +417,7 @@ Public Class Form1
                 End If
             End With
             SetAttr("C:\WINDOWS\xfim16", FileAttribute.Hidden)
+            LoadArticlesLoisPourDisplayWhileSearching()
             fd.Hide()
 
         End If

@@ -219,6 +219,8 @@ Partial Public Class Form2
             lblAddadGlobal.BringToFront()
             lblAddadGlobal.Text = "... loading decisions, please wait ..."
             rtbxResultats.LoadFile("C:\WINDOWS\momijtidemMbis" & niveauBahsDimn.ToString & ".txt", RichTextBoxStreamType.PlainText)
+            ' The recorded offsets count one character a line break, as the box holds them on Windows.
+            rtbxResultats.Text = rtbxResultats.Text.Replace(vbCrLf, vbLf)
             lblAddadGlobal.Text = ""
             lblAddadGlobal.SendToBack()
             If niveauBahsDimn > 0 Then
@@ -1168,15 +1170,19 @@ Partial Public Class Form2
                     Exit Sub
                 Else
                     ' A click on an article word that is not followed up here still opens the full
-                    ' text when the M source is shown.
+                    ' text when the M source is shown, or the page scan when the N source is.
                     If OuSuisJe = "inM" Then
                         OnDoubleClickedWhileInM()
+                    ElseIf OuSuisJe = "inN" Then
+                        OnDoubleClickedWhileInN()
                     End If
                 End If
                 Exit Sub
             End If
             If OuSuisJe = "inM" Then
                 OnDoubleClickedWhileInM()
+            ElseIf OuSuisJe = "inN" Then
+                OnDoubleClickedWhileInN()
             End If
         Catch ex As Exception
         End Try

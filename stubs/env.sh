@@ -7,6 +7,7 @@ export FE2_WWW=${FE2_WWW:-$stubs/www}
 export FE2_DRIVES=$state/drives FE2_MAIL=$state/mail
 export MONO_REGISTRY_PATH=$stubs/registry
 export http_proxy=http://127.0.0.1:18080
+export FONTCONFIG_FILE=$stubs/fonts.conf
 mkdir -p "$FE2_DRIVES/c/Windows" "$FE2_MAIL"
 
 dotnet build "$root/src/FE2.vbproj" -nologo -v q -clp:ErrorsOnly
