@@ -28,6 +28,7 @@ cert-sync --quiet --user "$state/smtp.pem"
 if [ -z "${DISPLAY:-}" ]; then
   Xvfb :77 -screen 0 1280x1024x24 >/dev/null 2>&1 &
   export DISPLAY=:77
+  for i in $(seq 50); do [ -e /tmp/.X11-unix/X77 ] && break; sleep 0.1; done
 fi
 
 # The printer: a PDF printer of cups-pdf, printing into ~/PDF.
