@@ -23,6 +23,9 @@ if [ ! -f "$state/smtp.pfx" ]; then
   openssl pkcs12 -export -keypbe PBE-SHA1-3DES -certpbe PBE-SHA1-3DES -macalg sha1 -passout pass:fe2 \
     -inkey "$state/smtp.key" -in "$state/smtp.pem" -out "$state/smtp.pfx"
 fi
+# An earlier certificate of the same name (another checkout's) would shadow this one in Mono's stores.
+rm -f ~/.config/.mono/new-certs/Trust/"$(openssl x509 -noout -subject_hash -in "$state/smtp.pem")".*
+grep -l smtp.gmail.com ~/.config/.mono/certs/Trust/* 2>/dev/null | xargs -r rm -f
 cert-sync --quiet --user "$state/smtp.pem"
 
 if [ -z "${DISPLAY:-}" ]; then
