@@ -54,8 +54,7 @@ Public Class SearchTests
     Sub ResultsShowTheFirstSourceWithDecisionsAndCutTheLists()
         Ui.Run(Sub()
                    Dim main As Form1 = StartMain()
-                   main.lbxSujets.Items.Add("إيجار")
-                   Dim res As Form2 = Results(Sub() Raise(main.btnBahs, "Click", EventArgs.Empty))
+                   Dim res As Form2 = ResultsFor(main, "إيجار")
                    Assert.Equal("inM", res.OuSuisJe)
                    Assert.Equal(15, Lines(res.rtbxResultats.Text, "قرار رقم"))
                    Raise(res.btnResN, "Click", EventArgs.Empty)
@@ -66,8 +65,7 @@ Public Class SearchTests
                    res.Dispose()
 
                    main.lbxSujets.Items.Clear()
-                   main.lbxSujets.Items.Add("شركات")
-                   res = Results(Sub() Raise(main.btnBahs, "Click", EventArgs.Empty))
+                   res = ResultsFor(main, "شركات")
                    Assert.Equal("inH", res.OuSuisJe)
                    Assert.Contains("مسؤولية المسير", res.rtbxResultats.Text)
                    res.Dispose()
@@ -79,8 +77,7 @@ Public Class SearchTests
     Sub SearchWithinResultsGoesDownAndUpTheLevels()
         Ui.Run(Sub()
                    Dim main As Form1 = StartMain()
-                   main.lbxSujets.Items.Add("إيجار")
-                   Dim res As Form2 = Results(Sub() Raise(main.btnBahs, "Click", EventArgs.Empty))
+                   Dim res As Form2 = ResultsFor(main, "إيجار")
                    res.tbxBahsDimn.Text = "الكراء"
                    Raise(res.btnBahsDimn, "Click", EventArgs.Empty)
                    Assert.Equal(1, niveauBahsDimn)
@@ -109,8 +106,7 @@ Public Class SearchTests
     Sub BackClearsTheResultsAndShowsTheMainScreen()
         Ui.Run(Sub()
                    Dim main As Form1 = StartMain()
-                   main.lbxSujets.Items.Add("بيع")
-                   Dim res As Form2 = Results(Sub() Raise(main.btnBahs, "Click", EventArgs.Empty))
+                   Dim res As Form2 = ResultsFor(main, "بيع")
                    Assert.True(File.Exists("C:\WINDOWS\momijtidemM0.txt"))
                    Dim shown As Form1 = Nothing
                    WhileModal(Sub() Raise(res.btnAouda, "Click", EventArgs.Empty),

@@ -5,11 +5,6 @@ Imports FE2
 ' The subscribers' jobs sit behind the demo's flags, which only these tests set.
 Public Class SubscriberTests
 
-    Private Shared Function ResultsFor(ByVal main As Form1, ByVal subject As String) As Form2
-        main.lbxSujets.Items.Add(subject)
-        Return Results(Sub() Raise(main.btnBahs, "Click", EventArgs.Empty))
-    End Function
-
     ' Selects part, found after the first occurrence of after, and double-clicks it.
     Private Shared Sub DoubleClick(ByVal res As Form2, ByVal after As String, ByVal part As String)
         Dim text As String = res.rtbxResultats.Text

@@ -48,6 +48,12 @@ Module Ui
         Return Application.OpenForms.OfType(Of FE2.Form2)().Last()
     End Function
 
+    ' Searches the main screen's chosen subjects plus subject and returns the results screen.
+    Function ResultsFor(ByVal main As FE2.Form1, ByVal subject As String) As FE2.Form2
+        main.lbxSujets.Items.Add(subject)
+        Return Results(Sub() Raise(main.btnBahs, "Click", EventArgs.Empty))
+    End Function
+
     ' Raises a control's event as the user's action would, e.g. Raise(lblUp, "Click", EventArgs.Empty).
     Sub Raise(ByVal control As Control, ByVal name As String, ByVal e As EventArgs)
         control.GetType().GetMethod("On" & name, BindingFlags.Instance Or BindingFlags.NonPublic).Invoke(control, New Object() {e})
