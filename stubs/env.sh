@@ -6,7 +6,6 @@ state=$root/.state                      # drive folder, mail, certificate, path 
 export FE2_WWW=${FE2_WWW:-$stubs/www}
 export FE2_DRIVES=$state/drives FE2_MAIL=$state/mail
 export MONO_REGISTRY_PATH=$stubs/registry
-export http_proxy=http://127.0.0.1:18080
 export FONTCONFIG_FILE=$stubs/fonts.conf
 mkdir -p "$FE2_DRIVES/c/Windows" "$FE2_MAIL"
 
@@ -14,6 +13,9 @@ dotnet build "$root/src/FE2.vbproj" -nologo -v q -clp:ErrorsOnly
 dotnet build "$stubs/StandIn/StandIn.vbproj" -nologo -v q -clp:ErrorsOnly
 gcc -shared -fPIC -O2 -o "$state/winpath.so" "$stubs/winpath/winpath.c" -ldl
 FE2_PRELOAD=$state/winpath.so
+# The program reaches the vendor's servers through the stand-in; set after the builds, whose
+# package restore goes to the registry itself.
+export http_proxy=http://127.0.0.1:18080
 
 # smtp.gmail.com is this machine, with a certificate that Mono trusts.
 grep -q ' smtp.gmail.com' /etc/hosts || echo '127.0.0.1 smtp.gmail.com' >> /etc/hosts
@@ -25,11 +27,11 @@ if [ ! -f "$state/smtp.pfx" ]; then
 fi
 # An earlier certificate of the same name (another checkout's) would shadow this one in Mono's stores.
 rm -f ~/.config/.mono/new-certs/Trust/"$(openssl x509 -noout -subject_hash -in "$state/smtp.pem")".*
-grep -l smtp.gmail.com ~/.config/.mono/certs/Trust/* 2>/dev/null | xargs -r rm -f
+grep -l smtp.gmail.com ~/.config/.mono/certs/Trust/* 2>/dev/null | xargs -r rm -f || true
 cert-sync --quiet --user "$state/smtp.pem"
 
 if [ -z "${DISPLAY:-}" ]; then
-  Xvfb :77 -screen 0 1280x1024x24 >/dev/null 2>&1 &
+  Xvfb :77 -screen 0 1280x1024x24 -noreset >/dev/null 2>&1 &
   export DISPLAY=:77
   for i in $(seq 50); do [ -e /tmp/.X11-unix/X77 ] && break; sleep 0.1; done
 fi

@@ -58,7 +58,10 @@ Public Class MailTests
                                                  Xdo("mousemove", "--window", quit, "5", "5", "click", "1")
                                                  Exit For
                                              End If
-                                             If Not named AndAlso Xdo("search", "--onlyvisible", "--name", "Please enter your name") <> "" Then
+                                             Dim prompt As String = Xdo("search", "--onlyvisible", "--name", "Please enter your name")
+                                             If Not named AndAlso prompt <> "" Then
+                                                 ' With no window manager, keys go to the window under the pointer.
+                                                 Xdo("mousemove", "--window", prompt, "5", "5")
                                                  Xdo("type", "Tester Exit")
                                                  Xdo("key", "Return")
                                                  named = True
