@@ -764,9 +764,7 @@ Public Class Form1
         Me.Hide()
         newDate.Show()
         AddadGlobal = 0
-        aThread = New Thread(AddressOf newDate.RemplissageMomFiles)
-        aThread.IsBackground = True
-        aThread.Start()
+        newDate.RemplissageMomFiles()
     End Sub
 
     Private Sub cboChoixIla_Leave(ByVal sender As Object, ByVal e As System.EventArgs) Handles cboChoixIla.Leave
@@ -879,6 +877,7 @@ Public Class Form1
         lbxSujets.Items.Clear()
 
         btnBahs.Show()
+        btnBahs.Enabled = True
 
         tbxChoixSujet.Hide()
         rtbxSujets.Hide()
@@ -901,6 +900,8 @@ Public Class Form1
 
             rtb.SelectionStart = start
             rtb.SelectionLength = finish - start
+            ' A line break kept as CR LF leaves its CR in the selection.
+            If rtb.SelectedText.EndsWith(vbCr) Then rtb.SelectionLength -= 1
 
             tbxChoixSujet.Text = rtb.selectedtext
 

@@ -1,4 +1,5 @@
 Imports System.IO
+Imports System.Drawing
 Imports FE2
 
 Public Class SearchTests
@@ -7,11 +8,19 @@ Public Class SearchTests
     Sub SimpleSearchListsMatchingSubjectsAndOpensTheirResults()
         Ui.Run(Sub()
                    Dim main As Form1 = StartMain()
+                   Dim second As Point = main.rtbxSujets.GetPositionFromCharIndex(main.rtbxSujets.GetFirstCharIndexFromLine(1))
+                   Dim res As Form2 = Results(Sub() Raise(main.rtbxSujets, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, second.X + 5, second.Y + 5, 0)))
+                   Assert.Equal(" - بيع - ", res.lblNataejAlBahss.Text)
+                   Assert.EndsWith(" 9", res.Text)
+                   res.Dispose()
+                   main.Dispose()
+
+                   main = StartMain()
                    main.tbxChoixSujet.Text = "إيج"
                    Raise(main.tbxChoixSujet, "KeyUp", New KeyEventArgs(Keys.J))
                    Assert.Equal("إيجار", main.rtbxSujets.Text)
 
-                   Dim res As Form2 = Results(Sub() Raise(main.rtbxSujets, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
+                   res = Results(Sub() Raise(main.rtbxSujets, "MouseUp", New MouseEventArgs(MouseButtons.Left, 1, 5, 5, 0)))
                    Assert.Equal("المرجع كساندر 17", res.btnResM.Text)
                    Assert.Equal("النشرة القضائية 12", res.btnResN.Text)
                    Assert.Equal("العدل 3", res.btnResA.Text)
@@ -27,7 +36,15 @@ Public Class SearchTests
     Sub DetailedSearchCountsOnlyTheChosenSourceAndYears()
         Ui.Run(Sub()
                    Dim main As Form1 = StartMain()
-                   Raise(main.btnTypeBahs, "Click", EventArgs.Empty)
+                   main.btnTypeBahs.PerformClick()
+                   Dim shown As Integer = Application.OpenForms.OfType(Of Form2)().Count()
+                   Dim message As Form = Nothing
+                   WhileModal(Sub() main.btnBahs.PerformClick(), Sub(dialog)
+                                                                      message = dialog
+                                                                      dialog.Close()
+                                                                  End Sub)
+                   Assert.NotNull(message)
+                   Assert.Equal(shown, Application.OpenForms.OfType(Of Form2)().Count())
                    WhileModal(Sub()
                                   For i As Integer = 0 To 6
                                       main.cboChoixSujets.SelectedIndex = i
@@ -40,7 +57,7 @@ Public Class SearchTests
                    main.cboChoixIla.SelectedItem = "2011"
                    Assert.Equal("2011", main.tbxIla.Text)
 
-                   Dim res As Form2 = Results(Sub() Raise(main.btnBahs, "Click", EventArgs.Empty))
+                   Dim res As Form2 = Results(Sub() main.btnBahs.PerformClick())
                    Assert.Equal("النشرة القضائية 6", res.btnResN.Text)
                    Assert.False(res.btnResM.Enabled)
                    Assert.False(res.btnResA.Enabled)
@@ -57,10 +74,10 @@ Public Class SearchTests
                    Dim res As Form2 = ResultsFor(main, "إيجار")
                    Assert.Equal("inM", res.OuSuisJe)
                    Assert.Equal(15, Lines(res.rtbxResultats.Text, "قرار رقم"))
-                   Raise(res.btnResN, "Click", EventArgs.Empty)
+                   res.btnResN.PerformClick()
                    Assert.Equal(10, Lines(res.rtbxResultats.Text, "ص 15"))
                    Assert.Equal("النشرة القضائية 12", res.btnResN.Text)
-                   Raise(res.btnResB, "Click", EventArgs.Empty)
+                   res.btnResB.PerformClick()
                    Assert.Contains("مدة تسويغ المحل السكني", res.rtbxResultats.Text)
                    res.Dispose()
 
@@ -79,7 +96,7 @@ Public Class SearchTests
                    Dim main As Form1 = StartMain()
                    Dim res As Form2 = ResultsFor(main, "إيجار")
                    res.tbxBahsDimn.Text = "الكراء"
-                   Raise(res.btnBahsDimn, "Click", EventArgs.Empty)
+                   res.btnBahsDimn.PerformClick()
                    Assert.Equal(1, niveauBahsDimn)
                    Assert.Equal("كساندر 15", res.btnResM.Text)
                    Assert.Equal("النشرة القضائية 10", res.btnResN.Text)
@@ -109,7 +126,7 @@ Public Class SearchTests
                    Dim res As Form2 = ResultsFor(main, "بيع")
                    Assert.True(File.Exists("C:\WINDOWS\momijtidemM0.txt"))
                    Dim shown As Form1 = Nothing
-                   WhileModal(Sub() Raise(res.btnAouda, "Click", EventArgs.Empty),
+                   WhileModal(Sub() res.btnAouda.PerformClick(),
                               Sub(dialog)
                                   shown = TryCast(dialog, Form1)
                                   If shown IsNot Nothing Then dialog.Hide()
@@ -128,12 +145,12 @@ Public Class SearchTests
     Sub HelpAndContentsShowTheirTexts()
         Ui.Run(Sub()
                    Dim main As Form1 = StartMain()
-                   Raise(main.btnMussaed, "Click", EventArgs.Empty)
+                   main.btnMussaed.PerformClick()
                    Dim help As FormHelp = Application.OpenForms.OfType(Of FormHelp)().Last()
                    Assert.Contains("FE2 - Help", help.RichTextBox1.Text)
                    help.Dispose()
                    main.Show()
-                   Raise(main.btnMuhtawayat, "Click", EventArgs.Empty)
+                   main.btnMuhtawayat.PerformClick()
                    Dim contents As FormContents = Application.OpenForms.OfType(Of FormContents)().Last()
                    Assert.Contains("FE2 - Contents", contents.RichTextBox1.Text)
                    contents.Dispose()

@@ -40,18 +40,22 @@ Module Ui
         Return main
     End Function
 
-    ' Does what opens the results, waits for the search thread and returns the results screen.
+    ' Does what opens the results and returns the results screen; a message on the way (no
+    ' results) is closed, so that the test's checks fail instead of waiting on it.
     Function Results(ByVal open As Action) As FE2.Form2
-        open()
-        FE2.Module1.aThread.Join()
+        Dim before As New List(Of FE2.Form2)(Application.OpenForms.OfType(Of FE2.Form2)())
+        WhileModal(open, Sub(dialog) If TypeOf dialog IsNot FE2.Form2 Then dialog.Close())
         Application.DoEvents()
-        Return Application.OpenForms.OfType(Of FE2.Form2)().Last()
+        Return Application.OpenForms.OfType(Of FE2.Form2)().Except(before).Single()
     End Function
 
-    ' Searches the main screen's chosen subjects plus subject and returns the results screen.
+    ' Searches, on the main screen's detailed search, its chosen subjects plus subject and returns
+    ' the results screen.
     Function ResultsFor(ByVal main As FE2.Form1, ByVal subject As String) As FE2.Form2
+        main.Show()
+        If Not main.btnBahs.Visible Then main.btnTypeBahs.PerformClick()
         main.lbxSujets.Items.Add(subject)
-        Return Results(Sub() Raise(main.btnBahs, "Click", EventArgs.Empty))
+        Return Results(Sub() main.btnBahs.PerformClick())
     End Function
 
     ' Raises a control's event as the user's action would, e.g. Raise(lblUp, "Click", EventArgs.Empty).
