@@ -49,12 +49,14 @@ Public Class MailTests
     <Fact>
     Sub ExitMailsTheUsageLog()
         Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FE2.exe")
+        ' Windows this test process still shows (a form disposed by an ended thread) are not the program's.
+        Dim others() As String = Xdo("search", "--onlyvisible", "--name", "").Split(ChrW(10))
         Dim mails() As String = Sent(Sub()
                                          Dim program As Process = Process.Start(New ProcessStartInfo("mono", """" & exe & """") With {.UseShellExecute = False})
                                          Dim named As Boolean = False
                                          For i As Integer = 1 To 120
-                                             If Xdo("search", "--onlyvisible", "--name", "Fennotra sarl") <> "" Then
-                                                 Dim quit As String = Xdo("search", "--onlyvisible", "--name", "").Split(ChrW(10)).First(Function(w) Xdo("getwindowname", w) = "إنهاء")
+                                             If Xdo("search", "--onlyvisible", "--name", "Fennotra sarl").Split(ChrW(10)).Except(others).Any(Function(w) w <> "") Then
+                                                 Dim quit As String = Xdo("search", "--onlyvisible", "--name", "").Split(ChrW(10)).Except(others).First(Function(w) Xdo("getwindowname", w) = "إنهاء")
                                                  Xdo("mousemove", "--window", quit, "5", "5", "click", "1")
                                                  Exit For
                                              End If
