@@ -224,7 +224,7 @@ Public Class Form1
         FileOpen(3, "C:\users\user1\Desktop\mom\sujAnciensNouveaux.txt", OpenMode.Input)
         While Not EOF(3)
             toutesLesValeurses = Split(LineInput(3), "@")
-            If Not collAncienSujet.Contains(toutesLesValeurses(0)) Then
+            If UBound(toutesLesValeurses) > 0 AndAlso Not collAncienSujet.Contains(toutesLesValeurses(0)) Then
                 collAncienSujet.Add(toutesLesValeurses(0))
                 collNouveauSujet.Add(toutesLesValeurses(1))
             End If
@@ -596,7 +596,7 @@ Public Class Form1
     End Sub
     Function PutRtbxStrInYellow(ByVal strAChercher As String, ByVal rtbxOuChercher As System.Windows.Forms.RichTextBox) As Integer
         On Error Resume Next
-        Dim index As Integer = 1
+        Dim index As Integer = 0
         Dim Pos As Integer
         Dim IntOfHits As Integer = 0
         While Pos <> -1
@@ -1062,7 +1062,8 @@ Public Class Form1
             End If
 
         Catch ex As Exception
-            ' It's OK if the file doesn't exist.
+            ' It's OK if the file doesn't exist, or holds fewer lines than the six read first.
+            FileClose(1)
         End Try
 
     End Sub

@@ -589,10 +589,11 @@ Partial Public Class Form2
             End If
             totalBahsDimn = 0
             ' Every branch adds exactly one entry to each count stack, through
-            ' RemplissageBahsDimnO or Add(0). This keeps all six collections the same length, so
-            ' lblUp and lblDown can index them by level.
+            ' RemplissageBahsDimnM, RemplissageBahsDimnO or Add(0). This keeps all six collections
+            ' the same length, so lblUp and lblDown can index them by level. The M file is filtered
+            ' in pairs, so that each summary keeps its full-text file name.
             If btnResM.Enabled Then
-                RemplissageBahsDimnO("M"c, niveauBahsDimn)
+                RemplissageBahsDimnM(niveauBahsDimn)
             Else
                 collM.Add(0)
             End If
@@ -674,6 +675,8 @@ Partial Public Class Form2
                 Exit Sub
             End If
         Catch ex As Exception
+            ' A term that is no valid Like pattern stops a filter with its level files open.
+            FileClose(1, 2)
             EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-ERR FE btnBahsDimn_Click", ex.ToString & vbCrLf & vbCrLf & WinVersion)
             Exit Sub
         End Try
@@ -810,7 +813,7 @@ Partial Public Class Form2
     Public Function RechStrInRtbx(ByVal strAChercher As String, ByVal rtbxOuChercher As RichTextBox) As Integer
         On Error Resume Next
         Me.Cursor = Cursors.WaitCursor
-        Dim startIndex As Integer = 1
+        Dim startIndex As Integer = 0
         Dim sortieDeBoucle As Integer
         ' RichTextBoxFinds.None searches case-insensitively and matches inside words. Each hit is
         ' selected and painted yellow. The return value is the number of hits.
@@ -1114,7 +1117,7 @@ Partial Public Class Form2
                                     If leQanoun = "التجارة البحرية" Then
                                         isMaritime = True
                                     End If
-                                    collLesArticles.Add(madda & "@" & leQanoun)
+                                    collLesArticles.Add(madda.ToString("000") & "@" & leQanoun)
                                 End If
                             Next
                         Next
@@ -1122,7 +1125,8 @@ Partial Public Class Form2
                         If collLesArticles.Count > 0 Then
                             ' If the maritime-commerce law is named anywhere in the window it
                             ' wins. Otherwise the law comes from the first "position@law" entry
-                            ' after sorting.
+                            ' after sorting, the positions written with three digits so that the
+                            ' nearest comes first.
                             If isMaritime Then
                                 looc = "التجارة البحرية"
                             Else
@@ -1226,6 +1230,7 @@ Partial Public Class Form2
             Dim fichierCritiqueEnClair As String
             Dim found As Boolean
             Dim positionStartSelection As Integer
+            itemInColl = ""
             positionStartSelection = rtbxResultats.SelectionStart
             For Each leTotal As String In collDebutFinEtNumero
                 Dim tabDebEtFin() As String = leTotal.Split("@"c)

@@ -20,7 +20,7 @@ Module Jo_Sort
         End If
 
         q.Enqueue(awalcle)
-        q.Enqueue(tanicle)
+        If tanicle <> awalcle Then q.Enqueue(tanicle)
 
         ' The queue ends as a field order with the two keys first and the rest ascending. For
         ' example, keys "3" and "1" give 3, 1, 2, 4, 5.
@@ -163,12 +163,13 @@ Module Jo_Sort
         While Not EOF(3)
             mySort = LineInput(3)
             mySplit = Split(mySort, "@%&&%@")
-            ' Val(p) - 1 turns a 1-based field number into a 0-based index into the split line.
-            PrintLine(4, mySplit(CInt(Val(p1) - 1)))
-            PrintLine(4, mySplit(CInt(Val(p2) - 1)))
-            PrintLine(4, mySplit(CInt(Val(p3) - 1)))
-            PrintLine(4, mySplit(CInt(Val(p4) - 1)))
-            PrintLine(4, mySplit(CInt(Val(p5) - 1)))
+            ' Line j of the record is in the slot where j stands in array1, so the lines come
+            ' back in their original order.
+            PrintLine(4, mySplit(InStr(array1, "1") - 1))
+            PrintLine(4, mySplit(InStr(array1, "2") - 1))
+            PrintLine(4, mySplit(InStr(array1, "3") - 1))
+            PrintLine(4, mySplit(InStr(array1, "4") - 1))
+            PrintLine(4, mySplit(InStr(array1, "5") - 1))
         End While
 
         FileClose(4)
@@ -203,7 +204,7 @@ Module Jo_Sort
         End If
 
         q.Enqueue(awalcle)
-        q.Enqueue(tanicle)
+        If tanicle <> awalcle Then q.Enqueue(tanicle)
 
         If q.Contains("1") = False Then
             q.Enqueue("1")
@@ -310,10 +311,10 @@ Module Jo_Sort
             mySort = LineInput(3)
             mySplit = Split(mySort, "@%&&%@")
 
-            PrintLine(4, mySplit(CInt(Val(p1) - 1)))
-            PrintLine(4, mySplit(CInt(Val(p2) - 1)))
-            PrintLine(4, mySplit(CInt(Val(p3) - 1)))
-            PrintLine(4, mySplit(CInt(Val(p4) - 1)))
+            PrintLine(4, mySplit(InStr(array1, "1") - 1))
+            PrintLine(4, mySplit(InStr(array1, "2") - 1))
+            PrintLine(4, mySplit(InStr(array1, "3") - 1))
+            PrintLine(4, mySplit(InStr(array1, "4") - 1))
 
         End While
 
@@ -339,7 +340,7 @@ Module Jo_Sort
         Dim lineCount As Integer
         Dim i As Integer
         Dim myArray() As String
-        Dim list As Short
+        Dim list As Integer
 
 
         If System.IO.File.Exists(myFile) Then
@@ -372,7 +373,6 @@ Module Jo_Sort
 
             For i = 1 To UBound(myArray)
                 PrintLine(1, myArray(i))
-                ' list is a Short, so more than 32767 lines overflow it.
                 list = list + 1
             Next
 

@@ -54,12 +54,13 @@ Module Module1
             Dim ar As IO.FileInfo() = dra.GetFiles
             For Each rra In ar
                 myf = rra.FullName
-                ' Both Replace calls are case-sensitive and hit every match in the full path, so
+                ' Both Replace calls hit every match in the full path, jpg in any case, so
                 ' "Initial" anywhere in the path sends the GIF to a parallel "Final" tree.
-                myfGIF = myf.Replace("jpg", "gif")
+                myfGIF = Replace(myf, "jpg", "gif", Compare:=CompareMethod.Text)
                 myfGIF = myfGIF.Replace("Initial", "Final")
                 IMG = Image.FromFile(myf)
                 IMG.Save(myfGIF, System.Drawing.Imaging.ImageFormat.Gif)
+                IMG.Dispose()
                 newCount += 1
             Next
             For Each FolderItem As String In TransformJpgIntoGif(dra.FullName)

@@ -69,6 +69,8 @@ Module Module2
         Dim myData As String, myResult As String, myData2 As String, myResult2 As String, myData3 As String, myResult3 As String, myData4 As String, myResult4 As String, myData5 As String, myResult5 As String
         Dim cpt As Long
         FileOpen(1, PathFileACrypter, OpenMode.Input)
+        ' A source that does not open would leave EOF failing, and the loop never ending.
+        If Err.Number <> 0 Then Exit Sub
         FileOpen(2, PathFileCrypte, OpenMode.Append)
 
         While EOF(1) = False
@@ -113,6 +115,7 @@ Module Module2
         Dim myData As String, myData2 As String, myData3 As String, myData4 As String, myData5 As String
         Dim cpt As Long
         FileOpen(1, PathFileADecrypter, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         FileOpen(2, PathFileDecrypte, OpenMode.Append)
 
         While EOF(1) = False
@@ -149,6 +152,7 @@ Module Module2
         Dim myData As String, myResult As String, myData3 As String, myResult3 As String, myData4 As String, myResult4 As String, myData5 As String, myResult5 As String
         Dim cpt As Long
         FileOpen(1, PathFileACrypter, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         FileOpen(2, PathFileCrypte, OpenMode.Append)
 
         While EOF(1) = False
@@ -176,6 +180,7 @@ Module Module2
         Dim myData As String, myData3 As String, myData4 As String, myData5 As String
         Dim cpt As Long
         FileOpen(1, PathFileADecrypter, OpenMode.Input)
+        If Err.Number <> 0 Then Exit Sub
         FileOpen(2, PathFileDecrypte, OpenMode.Append)
         While EOF(1) = False
             Input(1, myData)

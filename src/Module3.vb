@@ -39,6 +39,7 @@ Module Module3
             de = mysr.ReadLine()
             mys.Close()
         Catch ex As Exception
+            If Not mys Is Nothing Then mys.Close()
 
         End Try
 
@@ -58,6 +59,7 @@ Module Module3
 
                 mys.Close()
             Catch ex As Exception
+                If Not mys Is Nothing Then mys.Close()
 
             End Try
         End If
@@ -97,10 +99,10 @@ Module Module3
 
             Dim pathhh As String
 
-            pathhh = My.Computer.FileSystem.SpecialDirectories.Temp & "glbmskhidrmm.txt"
+            pathhh = My.Computer.FileSystem.SpecialDirectories.Temp & "/glbmskhidrmm.txt"
 
 
-            FileOpen(5, pathhh, OpenMode.Append)
+            FileOpen(5, pathhh, OpenMode.Output)
 
             Print(5, total)
             FileClose(5)

@@ -93,7 +93,9 @@ Module Module_CryptoTortania
             fsOutput.Close()
 
         Catch proc As Exception
-
+            ' A wrong password fails the close of the crypto stream, which leaves both files open.
+            If fsInput IsNot Nothing Then fsInput.Close()
+            If fsOutput IsNot Nothing Then fsOutput.Close()
         End Try
 
     End Sub

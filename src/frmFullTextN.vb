@@ -44,6 +44,7 @@ Public Class frmFullTextN
             End If
 
         Catch ex As Exception
+            CurrentPageN = CurrentPageN - 1
         End Try
 
         ' Shown even when the next page was not found.
@@ -66,6 +67,8 @@ Public Class frmFullTextN
             GetImageFromServer(CurrentYear, CurrentPageN)
             Me.Cursor = Cursors.Default
         Catch ex As Exception
+            CurrentPageN = CurrentPageN + 1
+            Me.Cursor = Cursors.Default
         End Try
     End Sub
 

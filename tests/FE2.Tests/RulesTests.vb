@@ -11,6 +11,28 @@ Public Class RulesTests
     End Sub
 
     <Fact>
+    Sub JoSortOrdersRecordsByTheirKeysAndKeepsTheirLines()
+        Ui.Run(Sub()
+                   Directory.CreateDirectory("C:\sort")
+                   For Each name As String In {"five sorted", "four sorted"}
+                       File.Delete("C:\sort\" & name & ".txt")
+                   Next
+                   File.WriteAllLines("C:\sort\five.txt", {"a1", "b1", "k2", "d1", "e1", "a2", "b2", "k1", "d2", "e2"})
+                   WhileModal(Sub() JoSort52("3", "1", "C:\sort\five.txt", "C:\sort\five sorted.txt"), Sub(dialog) dialog.Close())
+                   Assert.Equal({"a2", "b2", "k1", "d2", "e2", "a1", "b1", "k2", "d1", "e1"}, File.ReadAllLines("C:\sort\five sorted.txt"))
+                   File.WriteAllLines("C:\sort\four.txt", {"a1", "b1", "k2", "d1", "a2", "b2", "k1", "d2"})
+                   WhileModal(Sub() JoSort42("3", "1", "C:\sort\four.txt", "C:\sort\four sorted.txt"), Sub(dialog) dialog.Close())
+                   Assert.Equal({"a2", "b2", "k1", "d2", "a1", "b1", "k2", "d1"}, File.ReadAllLines("C:\sort\four sorted.txt"))
+
+                   ' More lines than a Short counts.
+                   Dim many As String() = Enumerable.Range(0, 40000).Select(Function(i) (39999 - i).ToString("D5")).ToArray()
+                   File.WriteAllLines("C:\sort\many.txt", many)
+                   WhileModal(Sub() josort("C:\sort\many.txt"), Sub(dialog) dialog.Close())
+                   Assert.Equal(many.Reverse(), File.ReadAllLines("C:\sort\many.txt"))
+               End Sub)
+    End Sub
+
+    <Fact>
     Sub LatinToArabicFollowsTheKeyboardRows()
         Assert.Equal("ض"c, LatinToArabic("q"c))
         Assert.Equal("ا"c, LatinToArabic("h"c))

@@ -81,6 +81,14 @@ Public Class SubscriberTests
                        Assert.Equal("الفقرة الأولى", Clipboard.GetText())
                        full.Dispose()
 
+                       ' Within the results, a summary still opens its full text.
+                       res.tbxBahsDimn.Text = "2014"
+                       res.btnBahsDimn.PerformClick()
+                       DoubleClick(res, "2014 -", "المكتري")
+                       full = Application.OpenForms.OfType(Of frmFullTextC)().Single()
+                       Assert.StartsWith("النص الكامل للقرار 1006", full.RichTextBox1.Text)
+                       full.Dispose()
+
                        File.WriteAllText("C:\Windows\xfim16\fimanneetahdith.txt", "2013")
                        DoubleClick(res, "2014 -", "المكتري")
                        full = Application.OpenForms.OfType(Of frmFullTextC)().Single()
