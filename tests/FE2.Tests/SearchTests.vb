@@ -95,7 +95,7 @@ Public Class SearchTests
         Ui.Run(Sub()
                    Dim main As Form1 = StartMain()
                    Dim res As Form2 = ResultsFor(main, "إيجار")
-                   ' A term that no line can be matched with leaves the next search working.
+                   ' A term that is no valid Like pattern (an open bracket) leaves the next search working.
                    res.tbxBahsDimn.Text = "[الكراء"
                    res.btnBahsDimn.PerformClick()
                    res.tbxBahsDimn.Text = "الكراء"
