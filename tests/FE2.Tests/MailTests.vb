@@ -48,7 +48,7 @@ Public Class MailTests
 
     <Fact>
     Sub ExitMailsTheUsageLog()
-        Dim exe As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "FE2.exe")
+        Dim exe As String = Path.Combine(Path.GetDirectoryName(GetType(FE2.Form1).Assembly.Location), "FE2.exe")
         ' Windows this test process still shows (a form disposed by an ended thread) are not the program's.
         Dim others() As String = Xdo("search", "--onlyvisible", "--name", "").Split(ChrW(10))
         Dim mails() As String = Sent(Sub()
