@@ -4,7 +4,6 @@ Module Connexion
 #Region "Manage Connexion"
 
     Public Function CheckConnection(ByVal url As String) As Boolean
-        Dim toReturn As Boolean = False
         Dim request As HttpWebRequest
         Dim response As HttpWebResponse
         Try
@@ -14,15 +13,9 @@ Module Connexion
             response = request.GetResponse()
             ' GetResponse throws on 4xx and 5xx statuses, so this only separates 200 from other
             ' success or redirect codes.
-            If response.StatusCode = HttpStatusCode.OK Then
-                toReturn = True
-            Else
-                toReturn = False
-            End If
-            Return toReturn
+            Return response.StatusCode = HttpStatusCode.OK
         Catch e As Exception
-            toReturn = False
-            Return toReturn
+            Return False
         Finally
             ' Closing frees the pooled connection; otherwise later requests to the same host can
             ' stall.
@@ -46,21 +39,13 @@ Module Connexion
     End Sub
 
     Public Function FileIsOnWeb(ByVal nameOfFile As String) As Boolean
-        Dim toReturn As Boolean = False
         Dim response As HttpWebResponse
         Try
             Dim request As HttpWebRequest = WebRequest.Create(nameOfFile)
             response = request.GetResponse()
-
-            If response.StatusCode = HttpStatusCode.OK Then
-                toReturn = True
-            Else
-                toReturn = False
-            End If
-            Return toReturn
+            Return response.StatusCode = HttpStatusCode.OK
         Catch e As Exception
-            toReturn = False
-            Return toReturn
+            Return False
         Finally
             If Not response Is Nothing Then
                 response.Close()

@@ -47,7 +47,6 @@ Public Class Form1
         Dim moc As System.Management.ManagementObjectCollection
         Dim mo As System.Management.ManagementObject
         Dim strID As String = String.Empty
-        Dim strTemp As String = String.Empty
         mc = New System.Management.ManagementClass("Win32_Processor")
         moc = mc.GetInstances()
         For Each mo In moc
@@ -353,7 +352,7 @@ Public Class Form1
 
             If My.Settings.NomUser = "" Then
                 Dim entreeUser = InputBox("Please enter your name:", "")
-                If entreeUser.ToString <> "" And entreeUser.ToString.Length >= 5 Then
+                If entreeUser <> "" And entreeUser.Length >= 5 Then
                     My.Settings.NomUser = entreeUser
                     My.Settings.Save()
                     CodeClient = My.Settings.NomUser
@@ -496,7 +495,6 @@ Public Class Form1
     Public Sub LoadArticlesLoisPourDisplayWhileSearching()
 
         Dim ligneEnCours As String
-        Dim leMajibQuelconque() As String
         Dim ze4montAvant As String
         Dim nomFiler As String
         Dim collNss() As String
@@ -534,7 +532,6 @@ Public Class Form1
             FileOpen(1, nomFiler, OpenMode.Input)
             ze4montAvant = LineInput(1)
             miamPourDisplayWhileSearching.Add("ووو" & ze4montAvant) '3 ohod w wahda ula
-            leMajibQuelconque = Split(ze4montAvant, " - ")
             While Not EOF(1)
                 ligneEnCours = LineInput(1)
                 If ligneEnCours.StartsWith("<<") Then
@@ -580,12 +577,10 @@ Public Class Form1
     Public Sub WordSearchInSujets()
         Try
             Dim j As String
-            Dim FullStr As String
 
             rtbxSujets.Clear()
             For Each j In coll
-                FullStr = j
-                If FullStr Like "*" & tbxChoixSujet.Text & "*" Then
+                If j Like "*" & tbxChoixSujet.Text & "*" Then
                     If rtbxSujets.Text = "" Then rtbxSujets.Text = j Else rtbxSujets.Text = rtbxSujets.Text & Chr(13) & Chr(10) & j
                     PutRtbxStrInYellow(tbxChoixSujet.Text, rtbxSujets)
                 End If
@@ -903,9 +898,9 @@ Public Class Form1
             ' A line break kept as CR LF leaves its CR in the selection.
             If rtb.SelectedText.EndsWith(vbCr) Then rtb.SelectionLength -= 1
 
-            tbxChoixSujet.Text = rtb.selectedtext
+            tbxChoixSujet.Text = rtb.SelectedText
 
-            lbxSujets.Items.Add(rtb.selectedtext)
+            lbxSujets.Items.Add(rtb.SelectedText)
             btnBahs_Click(sender, e)
 
         Catch ex As Exception
@@ -1070,9 +1065,9 @@ Public Class Form1
 
     Private Sub btnAbonnement_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles btnAbonnement.Click
         Dim reply = InputBox("الرجاء تسجيل الأسم ورقم الهاتف", "الإشتراك", "")
-        If Not reply = "" And reply.ToString.Length >= 5 Then
+        If Not reply = "" And reply.Length >= 5 Then
             Me.Cursor = Cursors.WaitCursor
-            EmailToMyGmail("DEMANDE ABO F de " & CodeClient, reply.ToString)
+            EmailToMyGmail("DEMANDE ABO F de " & CodeClient, reply)
             Me.Cursor = Cursors.Default
             MsgBox("شكرا: سنتصل بكم خلال ثلاثة أيام.")
         End If

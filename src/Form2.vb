@@ -49,10 +49,10 @@ Partial Public Class Form2
         frm1.ShowDialog()
     End Sub
     Private Sub Form2_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        Dim HauteurEcran As String = Screen.PrimaryScreen.WorkingArea.Size.Height.ToString
+        Dim HauteurEcran As Integer = Screen.PrimaryScreen.WorkingArea.Size.Height
         ' On screens under 700 pixels high the form shrinks, and the controls below the results
         ' box move up by the amount it loses.
-        If Val(HauteurEcran) < 700 Then
+        If HauteurEcran < 700 Then
             Me.Height = Me.Height - 15
             rtbxResultats.Height = rtbxResultats.Height - 25
             tbxBahsDimn.Top = tbxBahsDimn.Top - 25
@@ -1222,7 +1222,7 @@ Partial Public Class Form2
                 result &= value(i)
             End If
         Next
-        Return result.ToString()
+        Return result
     End Function
     Public Sub OnDoubleClickedWhileInM()
         Try

@@ -1,7 +1,7 @@
 Imports System.Threading
 Imports Microsoft.VisualBasic
 Imports System.IO
-Imports System.drawing
+Imports System.Drawing
 Imports System.Management
 
 Module Module1
@@ -366,11 +366,7 @@ Module Module1
             End If
         Loop
         FileClose(5)
-        If IsExists Then
-            Return True
-        Else
-            Return False
-        End If
+        Return IsExists
 
     End Function
 

@@ -10,9 +10,9 @@ Module Module2
 
         For i = 0 To Len(acrypter) - 1
 
-            If ChrW(AscW(Mid(acrypter, i + 1, 1))) = "غ" Then
+            If Mid(acrypter, i + 1, 1) = "غ" Then
                 crypt = crypt & "Y"
-            ElseIf ChrW(AscW(Mid(acrypter, i + 1, 1))) = "،" Then
+            ElseIf Mid(acrypter, i + 1, 1) = "،" Then
                 crypt = crypt & "R"
             Else
                 crypt = crypt & ChrW(AscW(Mid(acrypter, i + 1, 1)) + cpt)
@@ -49,9 +49,9 @@ Module Module2
         cpt = 1
 
         For i = 0 To Len(adecrypter) - 1
-            If ChrW(AscW(Mid(adecrypter, i + 1, 1))) = "Y" Then
+            If Mid(adecrypter, i + 1, 1) = "Y" Then
                 decrypt = decrypt & "غ"
-            ElseIf ChrW(AscW(Mid(adecrypter, i + 1, 1))) = "R" Then
+            ElseIf Mid(adecrypter, i + 1, 1) = "R" Then
                 decrypt = decrypt & "،"
             Else
                 decrypt = decrypt & ChrW(AscW(Mid(adecrypter, i + 1, 1)) - cpt)
@@ -67,7 +67,6 @@ Module Module2
         On Error Resume Next
 
         Dim myData As String, myResult As String, myData2 As String, myResult2 As String, myData3 As String, myResult3 As String, myData4 As String, myResult4 As String, myData5 As String, myResult5 As String
-        Dim cpt As Long
         FileOpen(1, PathFileACrypter, OpenMode.Input)
         ' A source that does not open would leave EOF failing, and the loop never ending.
         If Err.Number <> 0 Then Exit Sub
@@ -98,7 +97,6 @@ Module Module2
 
             PrintLine(2, myResult2)
 
-            cpt = cpt + 1
         End While
 
         FileClose(2)
@@ -113,7 +111,6 @@ Module Module2
         On Error Resume Next
 
         Dim myData As String, myData2 As String, myData3 As String, myData4 As String, myData5 As String
-        Dim cpt As Long
         FileOpen(1, PathFileADecrypter, OpenMode.Input)
         If Err.Number <> 0 Then Exit Sub
         FileOpen(2, PathFileDecrypte, OpenMode.Append)
@@ -137,7 +134,6 @@ Module Module2
             PrintLine(2, jodecrypt(myData3))
             PrintLine(2, jodecrypt(myData5))
 
-            cpt = cpt + 1
         End While
 
         FileClose(2)
@@ -150,7 +146,6 @@ Module Module2
 
         On Error Resume Next
         Dim myData As String, myResult As String, myData3 As String, myResult3 As String, myData4 As String, myResult4 As String, myData5 As String, myResult5 As String
-        Dim cpt As Long
         FileOpen(1, PathFileACrypter, OpenMode.Input)
         If Err.Number <> 0 Then Exit Sub
         FileOpen(2, PathFileCrypte, OpenMode.Append)
@@ -169,7 +164,6 @@ Module Module2
             PrintLine(2, myResult3)
             PrintLine(2, myResult4)
             PrintLine(2, myResult5)
-            cpt = cpt + 1
         End While
         FileClose(2)
         FileClose(1)
@@ -178,7 +172,6 @@ Module Module2
     Sub FileDecryptOthers(ByVal PathFileADecrypter As String, ByVal PathFileDecrypte As String)
         On Error Resume Next
         Dim myData As String, myData3 As String, myData4 As String, myData5 As String
-        Dim cpt As Long
         FileOpen(1, PathFileADecrypter, OpenMode.Input)
         If Err.Number <> 0 Then Exit Sub
         FileOpen(2, PathFileDecrypte, OpenMode.Append)
@@ -192,7 +185,6 @@ Module Module2
             PrintLine(2, jodecrypt(myData3))
             PrintLine(2, jodecrypt(myData5))
             PrintLine(2, jodecrypt(myData4))
-            cpt = cpt + 1
         End While
 
         FileClose(2)

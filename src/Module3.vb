@@ -76,7 +76,7 @@ Module Module3
             Dim loginp As String
             loginp = login & "@gmail.com"
             SmtpMail.Credentials = New System.Net.NetworkCredential(loginp, glbmsk)
-            SmtpMail.Port = "587"
+            SmtpMail.Port = 587
             SmtpMail.Send(sMail)
 
         Catch ex As Exception
@@ -177,29 +177,15 @@ Module Module3
     Public Function CheckConnection2(ByVal url As String) As Boolean
         Dim hwrq As Net.HttpWebRequest
         Dim hwrs As Net.HttpWebResponse
-
-
-        Dim has_connection As Boolean = False
-
         Try
 
             hwrq = Net.HttpWebRequest.Create(url)
             hwrs = hwrq.GetResponse
 
 
-            If hwrs.StatusCode = Net.HttpStatusCode.OK Then
-                has_connection = True
-
-            Else
-                has_connection = False
-
-            End If
-            Return has_connection
+            Return hwrs.StatusCode = Net.HttpStatusCode.OK
         Catch ex As Exception
-            has_connection = False
-            Return has_connection
-
-
+            Return False
         Finally
             ' Always release the resources and close the connection
             If Not hwrs Is Nothing Then

@@ -115,7 +115,7 @@ Module Module_CryptoTortania
         Dim directories() As String = System.IO.Directory.GetFiles("C:\WINDOWS\dfdilah")
         Dim directories2() As String
 
-        Dim i, ii, iii As Integer
+        Dim i, ii As Integer
 
         Dim strshortname As String
         Dim strinput As String
@@ -169,7 +169,7 @@ Module Module_CryptoTortania
         System.IO.Directory.CreateDirectory("C:\WINDOWS\dfdilah")
         Dim directories() As String = System.IO.Directory.GetFiles("C:\WINDOWS\dfdilahCR")
         Dim directories2() As String
-        Dim i, ii, iii As Integer
+        Dim i, ii As Integer
         Dim strshortname As String
         Dim strinput As String
         For i = 0 To UBound(directories)

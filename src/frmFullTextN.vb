@@ -59,7 +59,7 @@ Public Class frmFullTextN
             Me.Cursor = Cursors.WaitCursor
             CurrentPageN = CurrentPageN - 1
             ' Hidden before loading once the lowest page is reached.
-            If Val(CurrentPageN) = MinimumPageN Then
+            If CurrentPageN = MinimumPageN Then
                 Me.lblPrevious.Visible = False
                 Me.Refresh()
             End If
