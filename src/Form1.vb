@@ -381,37 +381,37 @@ Public Class Form1
 
             With FSO
                 If Not .FolderExists("C:\WINDOWS\xfim16") Then
-                    MsgBox("Some folders are missing. Please contact Fennotra" & Chr(13) & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
+                    MsgBox("Some folders are missing. Please contact Fennotra" & vbCr & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
                     End
                 End If
 
                 If Not .FileExists("C:\WINDOWS\xfim16\fimsujets.txt") Then
-                    MsgBox("Some files are missing. Please contact Fennotra" & Chr(13) & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
+                    MsgBox("Some files are missing. Please contact Fennotra" & vbCr & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
                     End
                 End If
 
                 If Not .FileExists("C:\WINDOWS\xfim16\fimsources.txt") Then
-                    MsgBox("Some files are missing. Please contact Fennotra" & Chr(13) & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
+                    MsgBox("Some files are missing. Please contact Fennotra" & vbCr & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
                     End
                 End If
 
                 If Not .FileExists("C:\WINDOWS\xfim16\fimannees.txt") Then
-                    MsgBox("Some files are missing. Please contact Fennotra" & Chr(13) & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
+                    MsgBox("Some files are missing. Please contact Fennotra" & vbCr & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
                     End
                 End If
 
                 If Not .FileExists("C:\WINDOWS\xfim16\fimanneetahdith.txt") Then
-                    MsgBox("Some files are missing. Please contact Fennotra" & Chr(13) & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
+                    MsgBox("Some files are missing. Please contact Fennotra" & vbCr & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
                     End
                 End If
 
                 If Not .FileExists("C:\WINDOWS\xfim16\fimmusaed.rtf") Then
-                    MsgBox("Some files are missing. Please contact Fennotra" & Chr(13) & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
+                    MsgBox("Some files are missing. Please contact Fennotra" & vbCr & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
                     End
                 End If
 
                 If Not .FileExists("C:\WINDOWS\xfim16\fimcontents.rtf") Then
-                    MsgBox("Some files are missing. Please contact Fennotra" & Chr(13) & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
+                    MsgBox("Some files are missing. Please contact Fennotra" & vbCr & "(01/555010-1)", MsgBoxStyle.Critical, "Fennotra: Warning message")
                     End
                 End If
             End With
@@ -581,12 +581,12 @@ Public Class Form1
             rtbxSujets.Clear()
             For Each j In coll
                 If j Like "*" & tbxChoixSujet.Text & "*" Then
-                    If rtbxSujets.Text = "" Then rtbxSujets.Text = j Else rtbxSujets.Text = rtbxSujets.Text & Chr(13) & Chr(10) & j
+                    If rtbxSujets.Text = "" Then rtbxSujets.Text = j Else rtbxSujets.Text = rtbxSujets.Text & vbCrLf & j
                     PutRtbxStrInYellow(tbxChoixSujet.Text, rtbxSujets)
                 End If
             Next
         Catch ex As Exception
-            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE " & "WordSearchInSujets", ex.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10) & WinVersion)
+            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE " & "WordSearchInSujets", ex.ToString & vbCrLf & vbCrLf & WinVersion)
         End Try
     End Sub
     Function PutRtbxStrInYellow(ByVal strAChercher As String, ByVal rtbxOuChercher As System.Windows.Forms.RichTextBox) As Integer
@@ -646,7 +646,7 @@ Public Class Form1
 
             End Select
         Catch ex As Exception
-            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE " & "RemplissageCombo", ex.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10) & WinVersion)
+            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE " & "RemplissageCombo", ex.ToString & vbCrLf & vbCrLf & WinVersion)
         End Try
 
     End Sub
@@ -904,7 +904,7 @@ Public Class Form1
             btnBahs_Click(sender, e)
 
         Catch ex As Exception
-            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE rtbxSujets_MouseUp", ex.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10) & WinVersion)
+            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE rtbxSujets_MouseUp", ex.ToString & vbCrLf & vbCrLf & WinVersion)
         End Try
     End Sub
 
@@ -914,7 +914,7 @@ Public Class Form1
             rtbxSujets.LoadFile("C:\WINDOWS\xfim16\fimsujets.txt", RichTextBoxStreamType.PlainText)
             rtbxSujets.Refresh()
         Catch ex As Exception
-            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE tbxChoixSujet_Enter", ex.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10) & WinVersion)
+            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE tbxChoixSujet_Enter", ex.ToString & vbCrLf & vbCrLf & WinVersion)
         End Try
     End Sub
     '++///////////////////////////////
@@ -934,7 +934,7 @@ Public Class Form1
                 WordSearchInSujets()
             End If
         Catch ex As Exception
-            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE tbxChoixSujet_KeyUp", ex.ToString & Chr(13) & Chr(10) & Chr(13) & Chr(10) & WinVersion)
+            EmailToMyGmail(CodeClient & "-" & RegisteredOwner & "-" & "ERR FE tbxChoixSujet_KeyUp", ex.ToString & vbCrLf & vbCrLf & WinVersion)
         End Try
     End Sub
 
@@ -1024,7 +1024,7 @@ Public Class Form1
                 ligneeCR = LineInput(1)
 
                 While Not EOF(1)
-                    fd.rtbxAnnonceCurrent.Text = fd.rtbxAnnonceCurrent.Text & LineInput(1) & Chr(13) & Chr(10)
+                    fd.rtbxAnnonceCurrent.Text = fd.rtbxAnnonceCurrent.Text & LineInput(1) & vbCrLf
                     fd.Refresh()
                 End While
                 FileClose(1)

@@ -218,8 +218,7 @@ Module Module1
         Dim mmm As String
         Dim nnn1 As String
         Dim nnn2 As String
-        ' Chr(65), Chr(66) and Chr(77) are the column titles A, B and M.
-        PrintLine(2, "SUJET" & Chr(9) & Chr(65) & Chr(9) & Chr(66) & Chr(9) & Chr(77))
+        PrintLine(2, "SUJET" & vbTab & "A" & vbTab & "B" & vbTab & "M")
         Do While Not EOF(1)
             mmm = LineInput(1)
             nnn = nnn + 1
@@ -272,7 +271,7 @@ Module Module1
             FileClose(5)
             FileClose(6)
             FileClose(7)
-            PrintLine(2, mmm & Chr(9) & nA.ToString & Chr(9) & nB.ToString & Chr(9) & nM.ToString)
+            PrintLine(2, mmm & vbTab & nA.ToString & vbTab & nB.ToString & vbTab & nM.ToString)
         Loop
 
 
