@@ -361,9 +361,9 @@ Partial Public Class Form2
     End Sub
 
     Public Sub RemplissageMomFileM()
-        Dim monSujet, maCritique, mesFaits, mesMoyens, mesAttendus, laSum, parties As String
+        Dim monAnnee, monResume, monFichier, mesMoyens, monSujet, laSum, parties As String
         Dim positionDePar As Integer
-        Dim koifee As String
+        Dim monSujetOld As String
         Control.CheckForIllegalCrossThreadCalls = False
         FileOpen(1, "C:\WINDOWS\xfim16\fimMc.txt", OpenMode.Input)
         ' The file is opened in Append mode, so any content already in it stays ahead of the new
@@ -380,24 +380,24 @@ Partial Public Class Form2
             End If
             ' A record in this file is five lines in this order. The first line is the subject key
             ' matched against MySujetsCR between "@" delimiters.
-            mesAttendus = LineInput(1)
-            mesMoyens = LineInput(1)
             monSujet = LineInput(1)
-            maCritique = LineInput(1)
-            mesFaits = LineInput(1)
+            mesMoyens = LineInput(1)
+            monAnnee = LineInput(1)
+            monResume = LineInput(1)
+            monFichier = LineInput(1)
             If anneeDepart = "" Then
-                If MySujetsCR Like "*@" & mesAttendus & "@*" Then
-                    parties = jodecrypt(monSujet) & jodecrypt(maCritique)
+                If MySujetsCR Like "*@" & monSujet & "@*" Then
+                    parties = jodecrypt(monAnnee) & jodecrypt(monResume)
                     positionDePar = parties.LastIndexOf("(")
                     laSum = Strings.Left(parties, positionDePar + 1) & "قرار رقم.........."
                     ' Only the first 15 matches are written, but totalM counts every match.
                     If totalM < 15 Then
                         ' A heading is written whenever the subject key changes from the previous
-                        ' written match. koifee starts unset, so the first match gets one.
-                        If mesAttendus <> koifee Then
-                            PrintLine(2, "=====" & jodecrypt(mesAttendus) & " =====")
+                        ' written match. monSujetOld starts unset, so the first match gets one.
+                        If monSujet <> monSujetOld Then
+                            PrintLine(2, "=====" & jodecrypt(monSujet) & " =====")
                             ' This filler line keeps the file in two-line pairs: heading then
-                            ' "000000", summary then the facts line. PressButtonResM reads it two
+                            ' "000000", summary then its file name. PressButtonResM reads it two
                             ' lines at a time and takes the second line as the full-text file
                             ' name.
                             PrintLine(2, "000000")
@@ -406,11 +406,11 @@ Partial Public Class Form2
                             ' at index 6, so Left(…, 7) keeps "Sujet (". With no "(" LastIndexOf
                             ' gives -1, Left(…, 0) is empty, and only the placeholder remains.
                             PrintLine(2, laSum)
-                            PrintLine(2, jodecrypt(mesFaits))
-                            koifee = mesAttendus
+                            PrintLine(2, jodecrypt(monFichier))
+                            monSujetOld = monSujet
                         Else
                             PrintLine(2, laSum)
-                            PrintLine(2, jodecrypt(mesFaits))
+                            PrintLine(2, jodecrypt(monFichier))
                         End If
                     End If
                     totalM += 1
@@ -418,20 +418,20 @@ Partial Public Class Form2
             Else
                 ' The year range is checked with a string comparison against the encoded values,
                 ' not a numeric one.
-                If MySujetsCR Like "*@" & mesAttendus & "@*" And anneeDepartCR <= monSujet And anneeArriveeCR >= monSujet Then
-                    parties = jodecrypt(monSujet) & jodecrypt(maCritique)
+                If MySujetsCR Like "*@" & monSujet & "@*" And anneeDepartCR <= monAnnee And anneeArriveeCR >= monAnnee Then
+                    parties = jodecrypt(monAnnee) & jodecrypt(monResume)
                     positionDePar = parties.LastIndexOf("(")
                     laSum = Strings.Left(parties, positionDePar + 1) & "قرار رقم.........."
                     If totalM < 15 Then
-                        If mesAttendus <> koifee Then
-                            PrintLine(2, "=====" & jodecrypt(mesAttendus) & " =====")
+                        If monSujet <> monSujetOld Then
+                            PrintLine(2, "=====" & jodecrypt(monSujet) & " =====")
                             PrintLine(2, "000000")
                             PrintLine(2, laSum)
-                            PrintLine(2, jodecrypt(mesFaits))
-                            koifee = mesAttendus
+                            PrintLine(2, jodecrypt(monFichier))
+                            monSujetOld = monSujet
                         Else
                             PrintLine(2, laSum)
-                            PrintLine(2, jodecrypt(mesFaits))
+                            PrintLine(2, jodecrypt(monFichier))
                         End If
                     End If
                     totalM += 1
@@ -449,8 +449,8 @@ Partial Public Class Form2
         End If
     End Sub
     Public Sub RemplissageMomFileO(ByVal ayye As Char)
-        Dim monSujet, maCritique, mesMoyens, mesAttendus As String
-        Dim mesAttendusOld As String
+        Dim monAnnee, monResume, mesMoyens, monSujet As String
+        Dim monSujetOld As String
         Dim total As Integer
         FileOpen(1, "C:\WINDOWS\xfim16\fim" & ayye & "c.txt", OpenMode.Input)
         FileOpen(2, "C:\WINDOWS\momijtidem" & ayye & "0.txt", OpenMode.Append)
@@ -460,37 +460,37 @@ Partial Public Class Form2
                 lblAddadGlobal.Text = "البحث في " & AddadGlobal.ToString & " حكم"
                 lblAddadGlobal.Refresh()
             End If
-            ' The records here are four lines, and the subject key comes first as in the M file,
-            ' though the order of the other lines differs.
-            mesMoyens = LineInput(1)
-            mesAttendus = LineInput(1)
+            ' The records here are four lines, in the order of the first four of an M record, the
+            ' subject key first.
             monSujet = LineInput(1)
-            maCritique = LineInput(1)
+            mesMoyens = LineInput(1)
+            monAnnee = LineInput(1)
+            monResume = LineInput(1)
             If anneeDepart = "" Then
-                If MySujetsCR Like "*@" & mesMoyens & "@*" Then
+                If MySujetsCR Like "*@" & monSujet & "@*" Then
                     ' Only the first 10 matches are written; total still counts all of them.
                     If total < 10 Then
-                        If mesMoyens <> mesAttendusOld Then
+                        If monSujet <> monSujetOld Then
                             ' The vbCrLf plus the break PrintLine adds leaves a blank line after
                             ' each entry.
-                            PrintLine(2, "=====" & jodecrypt(mesMoyens) & " =====" & vbCrLf)
-                            PrintLine(2, jodecrypt(monSujet) & jodecrypt(maCritique) & vbCrLf)
-                            mesAttendusOld = mesMoyens
+                            PrintLine(2, "=====" & jodecrypt(monSujet) & " =====" & vbCrLf)
+                            PrintLine(2, jodecrypt(monAnnee) & jodecrypt(monResume) & vbCrLf)
+                            monSujetOld = monSujet
                         Else
-                            PrintLine(2, jodecrypt(monSujet) & jodecrypt(maCritique) & vbCrLf)
+                            PrintLine(2, jodecrypt(monAnnee) & jodecrypt(monResume) & vbCrLf)
                         End If
                     End If
                     total += 1
                 End If
             Else
-                If MySujetsCR Like "*@" & mesMoyens & "@*" And anneeDepartCR <= monSujet And anneeArriveeCR >= monSujet Then
+                If MySujetsCR Like "*@" & monSujet & "@*" And anneeDepartCR <= monAnnee And anneeArriveeCR >= monAnnee Then
                     If total < 10 Then
-                        If mesMoyens <> mesAttendusOld Then
-                            PrintLine(2, "=====" & jodecrypt(mesMoyens) & " =====" & vbCrLf)
-                            PrintLine(2, jodecrypt(monSujet) & jodecrypt(maCritique) & vbCrLf)
-                            mesAttendusOld = mesMoyens
+                        If monSujet <> monSujetOld Then
+                            PrintLine(2, "=====" & jodecrypt(monSujet) & " =====" & vbCrLf)
+                            PrintLine(2, jodecrypt(monAnnee) & jodecrypt(monResume) & vbCrLf)
+                            monSujetOld = monSujet
                         Else
-                            PrintLine(2, jodecrypt(monSujet) & jodecrypt(maCritique) & vbCrLf)
+                            PrintLine(2, jodecrypt(monAnnee) & jodecrypt(monResume) & vbCrLf)
                         End If
                     End If
                     total += 1
@@ -1198,11 +1198,11 @@ Partial Public Class Form2
             ' from the digits in the 6 characters before the line end, and the year from the first
             ' 4 characters of the line. On the last line IndexOf gives -1, and Substring throws
             ' into the Catch.
-            Dim positionEspPrecedent As Integer = rtbxResultats.Text.IndexOf(vbLf, rtbxResultats.SelectionStart)
-            Dim llocutionDandLEspPrecd As String = rtbxResultats.Text.Substring(positionEspPrecedent - 6, 6)
-            Dim pageSelectee As String = getNumeric(llocutionDandLEspPrecd)
-            Dim positionEspSuiv As Integer = rtbxResultats.Text.LastIndexOf(vbLf, rtbxResultats.SelectionStart)
-            Dim annee As String = rtbxResultats.Text.Substring(positionEspSuiv + 1, 4)
+            Dim positionEspSuiv As Integer = rtbxResultats.Text.IndexOf(vbLf, rtbxResultats.SelectionStart)
+            Dim llocutionDandLEspSuiv As String = rtbxResultats.Text.Substring(positionEspSuiv - 6, 6)
+            Dim pageSelectee As String = getNumeric(llocutionDandLEspSuiv)
+            Dim positionEspPrecedent As Integer = rtbxResultats.Text.LastIndexOf(vbLf, rtbxResultats.SelectionStart)
+            Dim annee As String = rtbxResultats.Text.Substring(positionEspPrecedent + 1, 4)
             CurrentYear = annee
             CurrentPageN = CInt(pageSelectee)
             MinimumPageN = CInt(pageSelectee)
