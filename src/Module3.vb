@@ -20,8 +20,8 @@ Module Module3
         If CodeClient = "" Then Exit Sub
 
         Dim login As String = ""
-        Dim glbmsk As String = ""
-        Dim de As String = ""
+        Dim password As String = ""
+        Dim recipient As String = ""
         Dim wc As New System.Net.WebClient
         Dim mys As IO.Stream
         Dim mysr As IO.StreamReader
@@ -33,17 +33,17 @@ Module Module3
             login = mysr.ReadLine()
             mysr.ReadLine()
             mysr.ReadLine()
-            glbmsk = mysr.ReadLine()
+            password = mysr.ReadLine()
             mysr.ReadLine()
             mysr.ReadLine()
-            de = mysr.ReadLine()
+            recipient = mysr.ReadLine()
             mys.Close()
         Catch ex As Exception
             If Not mys Is Nothing Then mys.Close()
 
         End Try
 
-        If glbmsk = "" Then
+        If password = "" Then
             Try
                 mys = wc.OpenRead("http://www.vendor-mirror.example/TerzaSestaNonna.txt")
                 mysr = New IO.StreamReader(mys, System.Text.Encoding.Default)
@@ -52,10 +52,10 @@ Module Module3
                 login = mysr.ReadLine()
                 mysr.ReadLine()
                 mysr.ReadLine()
-                glbmsk = mysr.ReadLine()
+                password = mysr.ReadLine()
                 mysr.ReadLine()
                 mysr.ReadLine()
-                de = mysr.ReadLine()
+                recipient = mysr.ReadLine()
 
                 mys.Close()
             Catch ex As Exception
@@ -68,14 +68,14 @@ Module Module3
 
             Dim sMail As New System.Net.Mail.MailMessage
             sMail.Subject = sujet
-            sMail.To.Add(de)
+            sMail.To.Add(recipient)
             sMail.From = New System.Net.Mail.MailAddress("sales@vendor-mirror.example")
             sMail.Body = body
             Dim SmtpMail As New System.Net.Mail.SmtpClient("smtp.gmail.com")
             SmtpMail.EnableSsl = True
             Dim loginp As String
             loginp = login & "@gmail.com"
-            SmtpMail.Credentials = New System.Net.NetworkCredential(loginp, glbmsk)
+            SmtpMail.Credentials = New System.Net.NetworkCredential(loginp, password)
             SmtpMail.Port = 587
             SmtpMail.Send(sMail)
 

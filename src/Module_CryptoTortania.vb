@@ -17,10 +17,10 @@ Module Module_CryptoTortania
     Public Sub EncryptFile(ByVal pKeypass As String, ByVal PfiletoEncrypt As String, ByVal POutputEncrypt As String)
         On Error Resume Next
 
-        Dim bytSalt() As Byte = CreateKey(pKeypass)
+        Dim bytKey() As Byte = CreateKey(pKeypass)
         Dim bytIV() As Byte = CreateIV(pKeypass)
 
-        EncryptOrDecryptFile(PfiletoEncrypt, POutputEncrypt, bytSalt, bytIV, CryptoAction.ActionEncrypt)
+        EncryptOrDecryptFile(PfiletoEncrypt, POutputEncrypt, bytKey, bytIV, CryptoAction.ActionEncrypt)
 
 
     End Sub
@@ -28,10 +28,10 @@ Module Module_CryptoTortania
     Public Sub DecryptFile(ByVal pKeypass As String, ByVal PfiletoDecrypt As String, ByVal POutputDecrypt As String)
         On Error Resume Next
 
-        Dim bytSalt() As Byte = CreateKey(pKeypass)
+        Dim bytKey() As Byte = CreateKey(pKeypass)
         Dim bytIV() As Byte = CreateIV(pKeypass)
 
-        EncryptOrDecryptFile(PfiletoDecrypt, POutputDecrypt, bytSalt, bytIV, CryptoAction.ActionDecrypt)
+        EncryptOrDecryptFile(PfiletoDecrypt, POutputDecrypt, bytKey, bytIV, CryptoAction.ActionDecrypt)
 
 
     End Sub
@@ -72,23 +72,23 @@ Module Module_CryptoTortania
             Dim lngFileLength As Long = fsInput.Length
             Dim intBytesInCurrentBlock As Integer
 
-            Dim objCSDecryptor As CryptoStream
+            Dim objCryptoStream As CryptoStream
             Dim objRijndaelManaged As RijndaelManaged = New RijndaelManaged
 
             Select Case Direction
                 Case CryptoAction.ActionEncrypt
-                    objCSDecryptor = New CryptoStream(fsOutput, objRijndaelManaged.CreateEncryptor(bytKey, bytIV), CryptoStreamMode.Write)
+                    objCryptoStream = New CryptoStream(fsOutput, objRijndaelManaged.CreateEncryptor(bytKey, bytIV), CryptoStreamMode.Write)
                 Case CryptoAction.ActionDecrypt
-                    objCSDecryptor = New CryptoStream(fsOutput, objRijndaelManaged.CreateDecryptor(bytKey, bytIV), CryptoStreamMode.Write)
+                    objCryptoStream = New CryptoStream(fsOutput, objRijndaelManaged.CreateDecryptor(bytKey, bytIV), CryptoStreamMode.Write)
             End Select
 
             While lngBytesProcessed < lngFileLength
                 intBytesInCurrentBlock = fsInput.Read(bytBuffer, 0, 4096)
-                objCSDecryptor.Write(bytBuffer, 0, intBytesInCurrentBlock)
+                objCryptoStream.Write(bytBuffer, 0, intBytesInCurrentBlock)
                 lngBytesProcessed = lngBytesProcessed + intBytesInCurrentBlock
             End While
 
-            objCSDecryptor.Close()
+            objCryptoStream.Close()
             fsInput.Close()
             fsOutput.Close()
 
