@@ -41,7 +41,7 @@ Module Jo_Sort
         End If
 
 
-        Dim array1 As String
+        Dim fieldOrder As String
 
         Dim p1, p2, p3, p4, p5 As String
 
@@ -53,7 +53,7 @@ Module Jo_Sort
         p5 = q.Dequeue
 
 
-        array1 = p1 & p2 & p3 & p4 & p5
+        fieldOrder = p1 & p2 & p3 & p4 & p5
 
 
         FileOpen(1, fileToSort, OpenMode.Input)
@@ -141,9 +141,9 @@ Module Jo_Sort
 
             ' Field text must not contain the separator, or Split later returns more than five
             ' parts.
-            Dim Show As String = myArr & "@%&&%@" & myArr2 & "@%&&%@" & myArr3 & "@%&&%@" & myArr4 & "@%&&%@" & myArr5
+            Dim joinedLine As String = myArr & "@%&&%@" & myArr2 & "@%&&%@" & myArr3 & "@%&&%@" & myArr4 & "@%&&%@" & myArr5
 
-            PrintLine(2, Show)
+            PrintLine(2, joinedLine)
 
         End While
         ' Both files close before josort, which reuses file number 1 and reopens the work file.
@@ -163,13 +163,13 @@ Module Jo_Sort
         While Not EOF(3)
             mySort = LineInput(3)
             mySplit = Split(mySort, "@%&&%@")
-            ' Line j of the record is in the slot where j stands in array1, so the lines come
-            ' back in their original order.
-            PrintLine(4, mySplit(InStr(array1, "1") - 1))
-            PrintLine(4, mySplit(InStr(array1, "2") - 1))
-            PrintLine(4, mySplit(InStr(array1, "3") - 1))
-            PrintLine(4, mySplit(InStr(array1, "4") - 1))
-            PrintLine(4, mySplit(InStr(array1, "5") - 1))
+            ' Line j of the record is in the slot where j stands in fieldOrder, so the lines
+            ' come back in their original order.
+            PrintLine(4, mySplit(InStr(fieldOrder, "1") - 1))
+            PrintLine(4, mySplit(InStr(fieldOrder, "2") - 1))
+            PrintLine(4, mySplit(InStr(fieldOrder, "3") - 1))
+            PrintLine(4, mySplit(InStr(fieldOrder, "4") - 1))
+            PrintLine(4, mySplit(InStr(fieldOrder, "5") - 1))
         End While
 
         FileClose(4)
@@ -220,7 +220,7 @@ Module Jo_Sort
         End If
 
 
-        Dim array1 As String
+        Dim fieldOrder As String
 
         Dim p1, p2, p3, p4 As String
 
@@ -231,7 +231,7 @@ Module Jo_Sort
         p4 = q.Dequeue
 
 
-        array1 = p1 & p2 & p3 & p4
+        fieldOrder = p1 & p2 & p3 & p4
 
 
         FileOpen(1, fileToSort, OpenMode.Input)
@@ -290,9 +290,9 @@ Module Jo_Sort
             End If
 
 
-            Dim Show As String = myArr & "@%&&%@" & myArr2 & "@%&&%@" & myArr3 & "@%&&%@" & myArr4
+            Dim joinedLine As String = myArr & "@%&&%@" & myArr2 & "@%&&%@" & myArr3 & "@%&&%@" & myArr4
 
-            PrintLine(2, Show)
+            PrintLine(2, joinedLine)
 
         End While
         FileClose(2)
@@ -311,10 +311,10 @@ Module Jo_Sort
             mySort = LineInput(3)
             mySplit = Split(mySort, "@%&&%@")
 
-            PrintLine(4, mySplit(InStr(array1, "1") - 1))
-            PrintLine(4, mySplit(InStr(array1, "2") - 1))
-            PrintLine(4, mySplit(InStr(array1, "3") - 1))
-            PrintLine(4, mySplit(InStr(array1, "4") - 1))
+            PrintLine(4, mySplit(InStr(fieldOrder, "1") - 1))
+            PrintLine(4, mySplit(InStr(fieldOrder, "2") - 1))
+            PrintLine(4, mySplit(InStr(fieldOrder, "3") - 1))
+            PrintLine(4, mySplit(InStr(fieldOrder, "4") - 1))
 
         End While
 

@@ -76,26 +76,26 @@ Module Module1
     Public Function GetRqmcmptr(ByVal prod As String) As String
 
         Dim rq As String
-        Dim FSO3, act80File
-        FSO3 = CreateObject("Scripting.FileSystemObject")
+        Dim FSO, textFile
+        FSO = CreateObject("Scripting.FileSystemObject")
         ' A missing file or an unknown prod returns Nothing. Lines are read in a fixed order: C1,
         ' D1, FE2, Manal, Umam, then MB.
-        If FSO3.fileexists("C:\WINDOWS\rqmcmptr.txt") Then
-            act80File = FSO3.OpenTextFile("C:\WINDOWS\rqmcmptr.txt", 1)
+        If FSO.fileexists("C:\WINDOWS\rqmcmptr.txt") Then
+            textFile = FSO.OpenTextFile("C:\WINDOWS\rqmcmptr.txt", 1)
             Dim C1, D1, FE2, MANAL, B1, UMAM
-            C1 = act80File.readline
-            D1 = act80File.readline
-            FE2 = act80File.readline
-            MANAL = act80File.readline
-            UMAM = act80File.readline
-            B1 = act80File.readline
+            C1 = textFile.readline
+            D1 = textFile.readline
+            FE2 = textFile.readline
+            MANAL = textFile.readline
+            UMAM = textFile.readline
+            B1 = textFile.readline
             If prod = "C1" Then rq = C1
             If prod = "D1" Then rq = D1
             If prod = "FE2" Then rq = FE2
             If prod = "Manal" Then rq = MANAL
             If prod = "Umam" Then rq = UMAM
             If prod = "MB" Then rq = B1
-            act80File.Close()
+            textFile.Close()
         End If
         Return rq
 
@@ -103,22 +103,22 @@ Module Module1
 
     Public Function GetSjlmfth(ByVal prod As String)
         Dim rq
-        Dim FSO3, act80File
-        FSO3 = CreateObject("Scripting.FileSystemObject")
+        Dim FSO, textFile
+        FSO = CreateObject("Scripting.FileSystemObject")
         ' The file must hold nine lines in this exact order. Here the last key is "Mub", not "MB"
         ' as in GetRqmcmptr.
-        If FSO3.fileexists("C:\WINDOWS\sjlmfth.txt") Then
-            act80File = FSO3.OpenTextFile("C:\WINDOWS\sjlmfth.txt", 1)
+        If FSO.fileexists("C:\WINDOWS\sjlmfth.txt") Then
+            textFile = FSO.OpenTextFile("C:\WINDOWS\sjlmfth.txt", 1)
             Dim C1, D1, FE2, MANAL, B1, UMAM, FE2crt, C1crt, Manalcrt
-            C1 = act80File.readline
-            C1crt = act80File.readline
-            D1 = act80File.readline
-            FE2 = act80File.readline
-            FE2crt = act80File.readline
-            MANAL = act80File.readline
-            Manalcrt = act80File.readline
-            UMAM = act80File.readline
-            B1 = act80File.readline
+            C1 = textFile.readline
+            C1crt = textFile.readline
+            D1 = textFile.readline
+            FE2 = textFile.readline
+            FE2crt = textFile.readline
+            MANAL = textFile.readline
+            Manalcrt = textFile.readline
+            UMAM = textFile.readline
+            B1 = textFile.readline
             If prod = "C1" Then rq = C1
             If prod = "C1crt" Then rq = C1crt
             If prod = "D1" Then rq = D1
@@ -128,7 +128,7 @@ Module Module1
             If prod = "Manalcrt" Then rq = Manalcrt
             If prod = "Umam" Then rq = UMAM
             If prod = "Mub" Then rq = B1
-            act80File.Close()
+            textFile.Close()
         End If
         Return rq
     End Function
