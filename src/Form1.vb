@@ -1004,11 +1004,11 @@ Public Class Form1
 
         Dim pathFileAnnonceCurrent As String
         Dim ligneeCR As String
-        Dim TmpBgcolor As String
-        Dim Begin4mont As String
-        Dim Stop4mont As String
-        Dim ShowF4mont As String
-        Dim AlignF4mont As String
+        Dim TexteCentre As String
+        Dim TexteSurJaune As String
+        Dim TexteSurTurquoise As String
+        Dim Direction As String
+        Dim TexteEnRouge As String
 
         Try
             My.Computer.Network.DownloadFile("http://www.primary.example" & annonce, repTempo & "/CurrentAnnoncePourSplash.txt", "", "", False, 10000, True)
@@ -1016,11 +1016,11 @@ Public Class Form1
             pathFileAnnonceCurrent = repTempo & "/CurrentAnnoncePourSplash.txt"
             If System.IO.File.Exists(pathFileAnnonceCurrent) Then
                 FileOpen(1, pathFileAnnonceCurrent, OpenMode.Input)
-                ShowF4mont = LineInput(1)
-                Begin4mont = LineInput(1)
-                Stop4mont = LineInput(1)
-                AlignF4mont = LineInput(1)
-                TmpBgcolor = LineInput(1)
+                Direction = LineInput(1)
+                TexteSurJaune = LineInput(1)
+                TexteSurTurquoise = LineInput(1)
+                TexteEnRouge = LineInput(1)
+                TexteCentre = LineInput(1)
                 ligneeCR = LineInput(1)
 
                 While Not EOF(1)
@@ -1030,26 +1030,26 @@ Public Class Form1
                 FileClose(1)
                 fd.Refresh()
 
-                If ShowF4mont = "L" Then
+                If Direction = "L" Then
                     fd.rtbxAnnonceCurrent.RightToLeft = RightToLeft.No
                 Else
                     fd.rtbxAnnonceCurrent.RightToLeft = RightToLeft.Yes
                 End If
 
-                If Begin4mont <> "" Then
-                    fd.rtbxAnnonceCurrent.Find(Begin4mont, 0, RichTextBoxFinds.None)
+                If TexteSurJaune <> "" Then
+                    fd.rtbxAnnonceCurrent.Find(TexteSurJaune, 0, RichTextBoxFinds.None)
                     fd.rtbxAnnonceCurrent.SelectionBackColor = Color.Yellow
                 End If
-                If Stop4mont <> "" Then
-                    fd.rtbxAnnonceCurrent.Find(Stop4mont, 0, RichTextBoxFinds.None)
+                If TexteSurTurquoise <> "" Then
+                    fd.rtbxAnnonceCurrent.Find(TexteSurTurquoise, 0, RichTextBoxFinds.None)
                     fd.rtbxAnnonceCurrent.SelectionBackColor = Color.PaleTurquoise
                 End If
-                If AlignF4mont <> "" Then
-                    fd.rtbxAnnonceCurrent.Find(AlignF4mont, 0, RichTextBoxFinds.None)
+                If TexteEnRouge <> "" Then
+                    fd.rtbxAnnonceCurrent.Find(TexteEnRouge, 0, RichTextBoxFinds.None)
                     fd.rtbxAnnonceCurrent.SelectionColor = Color.DarkRed
                 End If
-                If TmpBgcolor <> "" AndAlso ligneeCR <> "Open web link" Then
-                    fd.rtbxAnnonceCurrent.Find(TmpBgcolor, 0, RichTextBoxFinds.None)
+                If TexteCentre <> "" AndAlso ligneeCR <> "Open web link" Then
+                    fd.rtbxAnnonceCurrent.Find(TexteCentre, 0, RichTextBoxFinds.None)
                     fd.rtbxAnnonceCurrent.SelectionAlignment = HorizontalAlignment.Center
                 End If
                 fd.rtbxAnnonceCurrent.Refresh()
